@@ -285,7 +285,7 @@ Public Class frmmain
             If pic = "" Or IO.File.Exists(Application.StartupPath & "\background\" & pic) = False Then
                 frmwinner.BackgroundImage = Nothing
             Else
-                frmwinner.BackgroundImage = System.Drawing.Image.FromFile(Application.StartupPath & "\background\" & pic)
+                frmwinner.BackgroundImage = System.Drawing.Image.FromFile((Application.StartupPath & "\background\" & pic).Replace("\", IO.Path.DirectorySeparatorChar))
                 frmwinner.BackgroundImageLayout = ImageLayout.Stretch
             End If
             ' The window shows "Please Wait" while the names are shuffled, and its title changes
@@ -382,7 +382,7 @@ Public Class frmmain
         If pic = "" Or IO.File.Exists(Application.StartupPath & "\background\" & pic) = False Then
             frmsettings.BackgroundImage = Nothing
         Else
-            frmsettings.BackgroundImage = System.Drawing.Image.FromFile(Application.StartupPath & "\background\" & pic)
+            frmsettings.BackgroundImage = System.Drawing.Image.FromFile((Application.StartupPath & "\background\" & pic).Replace("\", IO.Path.DirectorySeparatorChar))
             frmsettings.BackgroundImageLayout = ImageLayout.Stretch
         End If
         Me.Hide()

@@ -57,10 +57,10 @@ Public Class frmsettings
                 Module1.pic = My.Computer.FileSystem.GetName(openDial.FileName)
                 If Application.StartupPath & "\background\" = patho Then
                     ' Image.FromFile keeps the file open while the image is in use.
-                    Me.BackgroundImage = Image.FromFile(openDial.FileName)
+                    Me.BackgroundImage = Image.FromFile(openDial.FileName.Replace("\", IO.Path.DirectorySeparatorChar))
                 Else
                     FileCopy(openDial.FileName, Application.StartupPath & "\background\" & Module1.pic)
-                    Me.BackgroundImage = Image.FromFile(openDial.FileName)
+                    Me.BackgroundImage = Image.FromFile(openDial.FileName.Replace("\", IO.Path.DirectorySeparatorChar))
                 End If
 
 
@@ -105,7 +105,7 @@ Public Class frmsettings
             Case Windows.Forms.DialogResult.Yes
                 Dim sw As New IO.StreamWriter(Application.StartupPath & "\Settings.txt")
                 sw.WriteLine("item;settings")
-                sw.WriteLine("general;sample.jpg,Tahoma,3,24,-65408")
+                sw.WriteLine("general;sample.jpg,Tahoma,3,24,-65408,576x361,0")
                 sw.WriteLine("Winner;215,150")
                 sw.Close()
                 sw.Dispose()
@@ -170,7 +170,7 @@ Public Class frmsettings
                     If pic = "" Or Not IO.File.Exists(Application.StartupPath & "\background\" & Module1.pic) Then
                         Me.BackgroundImage = Nothing
                     Else
-                        Me.BackgroundImage = Image.FromFile(Application.StartupPath & "\background\" & Module1.pic)
+                        Me.BackgroundImage = Image.FromFile((Application.StartupPath & "\background\" & Module1.pic).Replace("\", IO.Path.DirectorySeparatorChar))
                         Me.BackgroundImageLayout = ImageLayout.Stretch
                     End If
                 Catch ex As Exception
