@@ -55,7 +55,7 @@ Public Class frmsettings
                 ' Only the file name is stored. Loading looks for it in the background folder,
                 ' which is why images from elsewhere are copied there.
                 Module1.pic = My.Computer.FileSystem.GetName(openDial.FileName)
-                If Application.StartupPath & "\background\" = patho Then
+                If (Application.StartupPath & "\background\").Replace("\", IO.Path.DirectorySeparatorChar) = patho.Replace("\", IO.Path.DirectorySeparatorChar) Then
                     ' Image.FromFile keeps the file open while the image is in use.
                     Me.BackgroundImage = Image.FromFile(openDial.FileName.Replace("\", IO.Path.DirectorySeparatorChar))
                 Else

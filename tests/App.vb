@@ -6,7 +6,7 @@ Imports System.Threading
 Friend Module App
     ' The texts of the message boxes shown during the last run.
     Friend ReadOnly Messages As New List(Of String)
-    ' What the next dialogs get; a message box with none left gets its last button.
+    ' What the next dialogs get; a dialog with none left is closed unanswered.
     Friend ReadOnly Replies As New Queue(Of Action(Of Form))
 
     Friend ReadOnly Property Main As frmmain
@@ -31,14 +31,10 @@ Friend Module App
         Return IO.Path.Combine(Application.StartupPath, name)
     End Function
 
-    ' Writes Names.txt with these names (Nothing: no file), runs the program, and calls body
-    ' once the main window is up; the main window is closed after it.
+    ' Writes Names.txt with these names (Nothing: the file stays as it is), runs the program,
+    ' and calls body once the main window is up; the main window is closed after it.
     Friend Sub Run(names As String(), body As Action)
-        If names Is Nothing Then
-            IO.File.Delete(FilePath("Names.txt"))
-        Else
-            IO.File.WriteAllLines(FilePath("Names.txt"), New String() {"Names:"}.Concat(names))
-        End If
+        If names IsNot Nothing Then IO.File.WriteAllLines(FilePath("Names.txt"), New String() {"Names:"}.Concat(names))
         Module1.dt = New DataTable
         Module1.dts = New DataTable
         Messages.Clear()
@@ -71,16 +67,30 @@ Friend Module App
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
+    Private shown As Form
+    Private waited As Integer
+
     Private Sub Answer(sender As Object, e As EventArgs)
         Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
-        If dialog Is Nothing Then Exit Sub
+        ' A dialog is answered after half a second, as a user would: Mono's file dialog
+        ' deadlocks when it closes while it is still making thumbnails.
+        If dialog IsNot shown Then waited = 0
+        shown = dialog
+        waited += 1
+        If dialog Is Nothing Or waited < 10 Then Exit Sub
         Dim text As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If text IsNot Nothing Then Messages.Add(text.GetValue(dialog))
-        If Replies.Count > 0 Then
-            Replies.Dequeue()(dialog)
-        ElseIf text IsNot Nothing Then
-            dialog.Controls.OfType(Of Button).Last().PerformClick()
+        If Replies.Count = 0 Then
+            dialog.Close()
+            Exit Sub
         End If
+        Try
+            Replies.Dequeue()(dialog)
+        Catch ex As Exception
+            ' A reply that does not fit this dialog: it is closed unanswered.
+            Messages.Add(dialog.Text & ": " & ex.Message)
+            dialog.Close()
+        End Try
     End Sub
 
     Friend Sub Press(dialog As Form, button As String)
@@ -97,7 +107,7 @@ Friend Module App
         Replies.Enqueue(
             Sub(f)
                 f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                Press(f, If(f.Text = "Open", "Open", "Save"))
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
             End Sub)
     End Sub
 

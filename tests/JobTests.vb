@@ -2,16 +2,174 @@ Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+' One test a job of the main window, then the rules those jobs rest on.
 Public Class JobTests
+    Private Shared Sub Type(box As TextBox, text As String)
+        box.Text = text
+    End Sub
+
+    Private Shared Sub SelectRow(index As Integer)
+        Main.DataGridView1.CurrentCell = Main.DataGridView1(1, index)
+    End Sub
+
     <Fact>
-    Public Sub StartListsTheNamesOfNamesTxt()
-        Console.WriteLine("STARTUP " & Application.StartupPath)
+    Public Sub StartWritesDefaultFilesAndListsTheNames()
+        IO.File.Delete(FilePath("Names.txt"))
         IO.File.Delete(FilePath("Settings.txt"))
+        Run(Nothing, Sub() Assert.Empty(Names()))
+        Assert.Equal({"Names:"}, IO.File.ReadAllLines(FilePath("Names.txt")))
+        Assert.Equal("general;sample.jpg,Tahoma,3,24,-65408,576x361,0", IO.File.ReadAllLines(FilePath("Settings.txt"))(1))
         Run({"Ann", "Ben"}, Sub()
                                 Assert.True(Main.Visible)
                                 Assert.Equal({"1 Ann", "2 Ben"}, Names())
                                 Assert.Equal("#", Main.DataGridView1.Columns(0).HeaderText)
                             End Sub)
-        Assert.Equal(3, IO.File.ReadAllLines(FilePath("Settings.txt")).Length)
+    End Sub
+
+    <Fact>
+    Public Sub AddAppendsTheNameWithTheNextIdAndSelectsIt()
+        Run({"Ann"}, Sub()
+                         Type(Main.txtname, "Ben")
+                         Main.btnadd.PerformClick()
+                         Assert.Equal({"1 Ann", "2 Ben"}, Names())
+                         Assert.True(Main.DataGridView1.Rows(1).Selected)
+                         Assert.Equal("", Main.txtname.Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditFillsTheBoxThenSaveWritesTheNameBack()
+        Run({"Ann", "Ben"}, Sub()
+                                SelectRow(1)
+                                Main.btnedit.PerformClick()
+                                Assert.Equal("Ben", Main.txtname.Text)
+                                Assert.Equal("Save", Trim(Main.btnedit.Text))
+                                Assert.False(Main.btnadd.Enabled Or Main.btndelete.Enabled Or Main.btnsearch.Enabled Or Main.btnclear.Enabled)
+                                Type(Main.txtname, "Bea")
+                                Main.btnedit.PerformClick()
+                                Assert.Equal({"1 Ann", "2 Bea"}, Names())
+                                Assert.Equal("Edit", Trim(Main.btnedit.Text))
+                                Assert.True(Main.btnadd.Enabled And Main.btndelete.Enabled And Main.btnsearch.Enabled And Main.btnclear.Enabled)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheRowOnYesAndRenumbers()
+        Run({"Ann", "Ben", "Cid"}, Sub()
+                                       SelectRow(1)
+                                       Reply("No")
+                                       Main.btndelete.PerformClick()
+                                       Assert.Equal(3, Names().Length)
+                                       Reply("Yes")
+                                       Main.btndelete.PerformClick()
+                                       Assert.Equal({"1 Ann", "2 Cid"}, Names())
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SearchShowsOnlyMatchingNames()
+        Run({"Ann", "Ben", "Cid"}, Sub()
+                                       Type(Main.txtsearch, "n")
+                                       Main.btnsearch.PerformClick()
+                                       Assert.Equal({"1 Ann", "2 Ben"}, Names())
+                                       Type(Main.txtsearch, "zz")
+                                       Main.btnsearch.PerformClick()
+                                       Assert.Empty(Names())
+                                       Assert.Equal({"No results found."}, Messages)
+                                       Type(Main.txtsearch, "")
+                                       Main.btnsearch.PerformClick()
+                                       Assert.Equal(3, Names().Length)
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClearEmptiesTheListAndNamesTxtOnClose()
+        Run({"Ann", "Ben"}, Sub()
+                                Reply("Yes")
+                                Main.btnclear.PerformClick()
+                                Assert.Empty(Names())
+                            End Sub)
+        Assert.Equal({"Names:"}, IO.File.ReadAllLines(FilePath("Names.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub SaveBacksTheListUpUnderADatedName()
+        Dim backup As String = FilePath("backup")
+        If IO.Directory.Exists(backup) Then IO.Directory.Delete(backup, True)
+        Run({}, Sub() Main.btnsave.PerformClick())
+        Assert.False(IO.Directory.Exists(backup))
+        Run({"Ann", "Ben"}, Sub()
+                                Replies.Enqueue(Sub(f) Press(f, "Save"))
+                                Main.btnsave.PerformClick()
+                            End Sub)
+        Dim file As String = IO.Directory.GetFiles(backup).Single()
+        Assert.Matches("^Data\d{4}-\d\d-\d\d-\d\d-\d\d-\d\d\.txt$", IO.Path.GetFileName(file))
+        Assert.Equal({"Names:", "Ann", "Ben"}, IO.File.ReadAllLines(file))
+        Assert.Equal({"File saved."}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub OpenRestoresABackupOverNamesTxt()
+        Dim file As String = FilePath("restore.txt")
+        IO.File.WriteAllLines(file, {"Names:", "Xia", "Yan"})
+        Run({"Ann"}, Sub()
+                         Reply("Yes")
+                         ReplyFile(file)
+                         Main.btnload.PerformClick()
+                         Assert.Equal({"1 Xia", "2 Yan"}, Names())
+                         Assert.Equal("File loaded.", Messages.Last())
+                     End Sub)
+        Assert.Equal({"Names:", "Xia", "Yan"}, IO.File.ReadAllLines(FilePath("Names.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingKeepsEveryNameWhateverTheSearch()
+        Run({"Ann", "Ben"}, Sub()
+                                Type(Main.txtname, "Cid")
+                                Main.btnadd.PerformClick()
+                                Type(Main.txtsearch, "Ann")
+                                Main.btnsearch.PerformClick()
+                            End Sub)
+        Assert.Equal({"Names:", "Ann", "Ben", "Cid"}, IO.File.ReadAllLines(FilePath("Names.txt")))
+        Run(Nothing, Sub() Assert.Equal({"1 Ann", "2 Ben", "3 Cid"}, Names()))
+    End Sub
+
+    <Fact>
+    Public Sub AddAndEditRefuseEmptyAndDuplicateNames()
+        Run({"Ann", "Ben"}, Sub()
+                                Type(Main.txtname, "")
+                                Main.btnadd.PerformClick()
+                                Type(Main.txtname, "Ann")
+                                Main.btnadd.PerformClick()
+                                Assert.Equal({"1 Ann", "2 Ben"}, Names())
+                                SelectRow(1)
+                                Main.btnedit.PerformClick()
+                                Type(Main.txtname, "")
+                                Main.btnedit.PerformClick()
+                                Type(Main.txtname, "Ann")
+                                Main.btnedit.PerformClick()
+                                Assert.Equal({"1 Ann", "2 Ben"}, Names())
+                                Type(Main.txtname, "Ben")
+                                Main.btnedit.PerformClick()
+                                Assert.Equal("Edit", Trim(Main.btnedit.Text))
+                            End Sub)
+        Assert.Equal({"Please enter name.", "Name is duplicate.", "Please enter name.", "Name is duplicate."}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ApostrophesAreKeptOutOfNamesAndSearches()
+        Run({"Ann", "Ben"}, Sub()
+                                Dim key As New KeyPressEventArgs("'"c)
+                                Raise(Main.txtname, "OnKeyPress", key)
+                                Assert.True(key.Handled)
+                                Type(Main.txtsearch, "A'n")
+                                Main.btnsearch.PerformClick()
+                                Assert.Equal({"1 Ann"}, Names())
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ABlankLineEndsNamesTxt()
+        Run({"Ann", "", "Ben"}, Sub() Assert.Equal({"1 Ann"}, Names()))
     End Sub
 End Class
