@@ -4,10 +4,6 @@ Imports Xunit
 
 ' One test a job of the main window, then the rules those jobs rest on.
 Public Class JobTests
-    Private Shared Sub Type(box As TextBox, text As String)
-        box.Text = text
-    End Sub
-
     Private Shared Sub SelectRow(index As Integer)
         Main.DataGridView1.CurrentCell = Main.DataGridView1(1, index)
     End Sub
@@ -29,7 +25,7 @@ Public Class JobTests
     <Fact>
     Public Sub AddAppendsTheNameWithTheNextIdAndSelectsIt()
         Run({"Ann"}, Sub()
-                         Type(Main.txtname, "Ben")
+                         Main.txtname.Text = "Ben"
                          Main.btnadd.PerformClick()
                          Assert.Equal({"1 Ann", "2 Ben"}, Names())
                          Assert.True(Main.DataGridView1.Rows(1).Selected)
@@ -45,7 +41,7 @@ Public Class JobTests
                                 Assert.Equal("Ben", Main.txtname.Text)
                                 Assert.Equal("Save", Trim(Main.btnedit.Text))
                                 Assert.False(Main.btnadd.Enabled Or Main.btndelete.Enabled Or Main.btnsearch.Enabled Or Main.btnclear.Enabled)
-                                Type(Main.txtname, "Bea")
+                                Main.txtname.Text = "Bea"
                                 Main.btnedit.PerformClick()
                                 Assert.Equal({"1 Ann", "2 Bea"}, Names())
                                 Assert.Equal("Edit", Trim(Main.btnedit.Text))
@@ -69,14 +65,14 @@ Public Class JobTests
     <Fact>
     Public Sub SearchShowsOnlyMatchingNames()
         Run({"Ann", "Ben", "Cid"}, Sub()
-                                       Type(Main.txtsearch, "n")
+                                       Main.txtsearch.Text = "n"
                                        Main.btnsearch.PerformClick()
                                        Assert.Equal({"1 Ann", "2 Ben"}, Names())
-                                       Type(Main.txtsearch, "zz")
+                                       Main.txtsearch.Text = "zz"
                                        Main.btnsearch.PerformClick()
                                        Assert.Empty(Names())
                                        Assert.Equal({"No results found."}, Messages)
-                                       Type(Main.txtsearch, "")
+                                       Main.txtsearch.Text = ""
                                        Main.btnsearch.PerformClick()
                                        Assert.Equal(3, Names().Length)
                                    End Sub)
@@ -125,9 +121,9 @@ Public Class JobTests
     <Fact>
     Public Sub ClosingKeepsEveryNameWhateverTheSearch()
         Run({"Ann", "Ben"}, Sub()
-                                Type(Main.txtname, "Cid")
+                                Main.txtname.Text = "Cid"
                                 Main.btnadd.PerformClick()
-                                Type(Main.txtsearch, "Ann")
+                                Main.txtsearch.Text = "Ann"
                                 Main.btnsearch.PerformClick()
                             End Sub)
         Assert.Equal({"Names:", "Ann", "Ben", "Cid"}, IO.File.ReadAllLines(FilePath("Names.txt")))
@@ -137,19 +133,19 @@ Public Class JobTests
     <Fact>
     Public Sub AddAndEditRefuseEmptyAndDuplicateNames()
         Run({"Ann", "Ben"}, Sub()
-                                Type(Main.txtname, "")
+                                Main.txtname.Text = ""
                                 Main.btnadd.PerformClick()
-                                Type(Main.txtname, "Ann")
+                                Main.txtname.Text = "Ann"
                                 Main.btnadd.PerformClick()
                                 Assert.Equal({"1 Ann", "2 Ben"}, Names())
                                 SelectRow(1)
                                 Main.btnedit.PerformClick()
-                                Type(Main.txtname, "")
+                                Main.txtname.Text = ""
                                 Main.btnedit.PerformClick()
-                                Type(Main.txtname, "Ann")
+                                Main.txtname.Text = "Ann"
                                 Main.btnedit.PerformClick()
                                 Assert.Equal({"1 Ann", "2 Ben"}, Names())
-                                Type(Main.txtname, "Ben")
+                                Main.txtname.Text = "Ben"
                                 Main.btnedit.PerformClick()
                                 Assert.Equal("Edit", Trim(Main.btnedit.Text))
                             End Sub)
@@ -162,7 +158,7 @@ Public Class JobTests
                                 Dim key As New KeyPressEventArgs("'"c)
                                 Raise(Main.txtname, "OnKeyPress", key)
                                 Assert.True(key.Handled)
-                                Type(Main.txtsearch, "A'n")
+                                Main.txtsearch.Text = "A'n"
                                 Main.btnsearch.PerformClick()
                                 Assert.Equal({"1 Ann"}, Names())
                             End Sub)
