@@ -11,9 +11,9 @@ Public Class frmmain
             id = 0
         Else
             Dim foundRows() As Data.DataRow
-            ' The name goes straight into the filter expression. txtname_KeyPress blocks the
-            ' apostrophe key because it would end the quoted string.
-            foundRows = dt.Select(" Name='" & txtname.Text & "'")
+            ' txtname_KeyPress blocks the apostrophe key, but a pasted one still reaches the filter
+            ' expression, so it is doubled there and does not end the quoted string.
+            foundRows = dt.Select(" Name='" & txtname.Text.Replace("'", "''") & "'")
             If foundRows.Length > 0 Then
                 MessageBox.Show("Name is duplicate.", "Error", MessageBoxButtons.OK.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Exit Sub
@@ -25,6 +25,9 @@ Public Class frmmain
         dr.Item(0) = id + 1
         dr.Item(1) = txtname.Text
         dt.Rows.Add(dr)
+        ' The search filter is cleared, so the new row is shown and is the last grid row.
+        dt.DefaultView.RowFilter = Nothing
+        txtsearch.Text = ""
         DataGridView1.DataSource = dt
         DataGridView1.CurrentCell = DataGridView1(0, DataGridView1.RowCount - 1)
         DataGridView1.Rows(DataGridView1.RowCount - 1).Selected = True
@@ -38,9 +41,9 @@ Public Class frmmain
         Dim rowindex As Integer = DataGridView1.CurrentCell.RowIndex
         ' Trim is needed because the button text is padded with spaces to sit beside its image.
         If Trim(btnedit.Text) = "Edit" Then
-            ' es holds the edited row's ID between the Edit and Save clicks. Add, delete, search
-            ' and clear stay disabled until Save, so that row cannot be removed or renumbered in
-            ' between.
+            ' es holds the edited row's ID between the Edit and Save clicks. Add, delete, search,
+            ' clear and load stay disabled until Save, so that row cannot be removed or renumbered
+            ' in between.
             es = DataGridView1.CurrentRow.Cells(0).Value
             txtname.Text = DataGridView1.CurrentRow.Cells(1).Value
             btnedit.Text = "      Save"
@@ -49,6 +52,7 @@ Public Class frmmain
             btndelete.Enabled = False
             btnsearch.Enabled = False
             btnclear.Enabled = False
+            btnload.Enabled = False
             Me.AcceptButton = btnedit
         Else
             If txtname.Text = "" Then
@@ -58,7 +62,7 @@ Public Class frmmain
             Dim foundRows() As Data.DataRow
             Dim foundnowRows() As Data.DataRow
 
-            foundRows = dt.Select(" Name='" & txtname.Text & "'")
+            foundRows = dt.Select(" Name='" & txtname.Text.Replace("'", "''") & "'")
             foundnowRows = dt.Select("ID='" & es & "'")
             If foundRows.Length > 0 Then
                 ' A matching name is accepted only when it belongs to the row being edited, so
@@ -75,6 +79,7 @@ Public Class frmmain
             btndelete.Enabled = True
             btnsearch.Enabled = True
             btnclear.Enabled = True
+            btnload.Enabled = True
             Me.AcceptButton = btnadd
             txtname.Text = ""
         End If
@@ -172,7 +177,8 @@ Public Class frmmain
             Dim strHarr() As String
             ' The first line is the "Names:" header and is skipped.
             strH = WriteAndReadToFile2.ReadLine
-            strHarr = strH.Split(",")
+            ' Split, unlike String.Split, takes the Nothing of an empty file.
+            strHarr = Split(strH, ",")
             ' The columns are added only here. The restore handler clears rows but relies on these
             ' columns still existing.
             dt.Columns.Add(New System.Data.DataColumn("ID", GetType(System.Int32)))
@@ -399,7 +405,10 @@ Public Class frmmain
             IO.Directory.CreateDirectory(Application.StartupPath & "\backup\")
         End If
         Try
-            ' Names.txt is rewritten first, so the backup copy matches the list on screen.
+            ' Names.txt is rewritten first, so the backup copy holds the whole list. The search filter
+            ' is lifted while the grid rows are written, as on close, and put back after.
+            Dim filter As String = dt.DefaultView.RowFilter
+            dt.DefaultView.RowFilter = Nothing
             Dim WriteAndReadToFile As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Names.txt")
             Dim sbd As New System.Text.StringBuilder
             sbd.Append("Names:")
@@ -416,6 +425,7 @@ Public Class frmmain
                 Next
                 WriteAndReadToFile.WriteLine(sbd.ToString())
             Next
+            dt.DefaultView.RowFilter = filter
             x = 0
             WriteAndReadToFile.Close()
             WriteAndReadToFile.Dispose()
@@ -467,7 +477,7 @@ Public Class frmmain
                     Dim strH As String
                     Dim strHarr() As String
                     strH = WriteAndReadToFile2.ReadLine
-                    strHarr = strH.Split(",")
+                    strHarr = Split(strH, ",")
                     Dim i As Integer = 1
                     While True
                         strH = WriteAndReadToFile2.ReadLine()
@@ -500,8 +510,8 @@ Public Class frmmain
     End Sub
 
     Private Sub txtname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtname.KeyPress
-        ' Character code 39 is the apostrophe, which would break the Select filters built from
-        ' this text.
+        ' Character code 39 is the apostrophe. The Select filters built from this text double
+        ' it, and typing one is still blocked.
         If Asc(e.KeyChar) = 39 Then
             e.Handled = True
         End If

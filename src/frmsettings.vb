@@ -55,6 +55,10 @@ Public Class frmsettings
                 ' Only the file name is stored. Loading looks for it in the background folder,
                 ' which is why images from elsewhere are copied there.
                 Module1.pic = My.Computer.FileSystem.GetName(openDial.FileName)
+                ' The old image is released first, as its file may be the one copied over below.
+                Dim oldImage As Image = Me.BackgroundImage
+                Me.BackgroundImage = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 If (Application.StartupPath & "\background\").Replace("\", IO.Path.DirectorySeparatorChar) = patho.Replace("\", IO.Path.DirectorySeparatorChar) Then
                     ' Image.FromFile keeps the file open while the image is in use.
                     Me.BackgroundImage = Image.FromFile(openDial.FileName.Replace("\", IO.Path.DirectorySeparatorChar))

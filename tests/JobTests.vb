@@ -30,6 +30,13 @@ Public Class JobTests
                          Assert.Equal({"1 Ann", "2 Ben"}, Names())
                          Assert.True(Main.DataGridView1.Rows(1).Selected)
                          Assert.Equal("", Main.txtname.Text)
+                         ' A search that hides every row is lifted, so the new name shows.
+                         Main.txtsearch.Text = "zz"
+                         Main.btnsearch.PerformClick()
+                         Main.txtname.Text = "Cid"
+                         Main.btnadd.PerformClick()
+                         Assert.Equal({"1 Ann", "2 Ben", "3 Cid"}, Names())
+                         Assert.True(Main.DataGridView1.Rows(2).Selected)
                      End Sub)
     End Sub
 
@@ -40,12 +47,12 @@ Public Class JobTests
                                 Main.btnedit.PerformClick()
                                 Assert.Equal("Ben", Main.txtname.Text)
                                 Assert.Equal("Save", Trim(Main.btnedit.Text))
-                                Assert.False(Main.btnadd.Enabled Or Main.btndelete.Enabled Or Main.btnsearch.Enabled Or Main.btnclear.Enabled)
+                                Assert.False(Main.btnadd.Enabled Or Main.btndelete.Enabled Or Main.btnsearch.Enabled Or Main.btnclear.Enabled Or Main.btnload.Enabled)
                                 Main.txtname.Text = "Bea"
                                 Main.btnedit.PerformClick()
                                 Assert.Equal({"1 Ann", "2 Bea"}, Names())
                                 Assert.Equal("Edit", Trim(Main.btnedit.Text))
-                                Assert.True(Main.btnadd.Enabled And Main.btndelete.Enabled And Main.btnsearch.Enabled And Main.btnclear.Enabled)
+                                Assert.True(Main.btnadd.Enabled And Main.btndelete.Enabled And Main.btnsearch.Enabled And Main.btnclear.Enabled And Main.btnload.Enabled)
                             End Sub)
     End Sub
 
@@ -95,8 +102,11 @@ Public Class JobTests
         Run({}, Sub() Main.btnsave.PerformClick())
         Assert.False(IO.Directory.Exists(backup))
         Run({"Ann", "Ben"}, Sub()
+                                Main.txtsearch.Text = "Ann"
+                                Main.btnsearch.PerformClick()
                                 Replies.Enqueue(Sub(f) Press(f, "Save"))
                                 Main.btnsave.PerformClick()
+                                Assert.Equal({"1 Ann"}, Names())
                             End Sub)
         Dim file As String = IO.Directory.GetFiles(backup).Single()
         Assert.Matches("^Data\d{4}-\d\d-\d\d-\d\d-\d\d-\d\d\.txt$", IO.Path.GetFileName(file))
@@ -153,7 +163,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub ApostrophesAreKeptOutOfNamesAndSearches()
+    Public Sub ApostrophesAreBlockedWhenTypedAndBreakNoFilter()
         Run({"Ann", "Ben"}, Sub()
                                 Dim key As New KeyPressEventArgs("'"c)
                                 Raise(Main.txtname, "OnKeyPress", key)
@@ -161,6 +171,14 @@ Public Class JobTests
                                 Main.txtsearch.Text = "A'n"
                                 Main.btnsearch.PerformClick()
                                 Assert.Equal({"1 Ann"}, Names())
+                                ' A pasted apostrophe gets past the key.
+                                Main.txtname.Text = "O'Neil"
+                                Main.btnadd.PerformClick()
+                                SelectRow(2)
+                                Main.btnedit.PerformClick()
+                                Main.btnedit.PerformClick()
+                                Assert.Equal({"1 Ann", "2 Ben", "3 O'Neil"}, Names())
+                                Assert.Equal("Edit", Trim(Main.btnedit.Text))
                             End Sub)
     End Sub
 
