@@ -1,5 +1,5 @@
 Public Class frmmain
-    Dim es As Integer
+    Dim editedId As Integer
     Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
         If txtname.Text = "" Then
             MessageBox.Show("Please enter name.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -41,10 +41,10 @@ Public Class frmmain
         Dim rowindex As Integer = DataGridView1.CurrentCell.RowIndex
         ' Trim is needed because the button text is padded with spaces to sit beside its image.
         If Trim(btnedit.Text) = "Edit" Then
-            ' es holds the edited row's ID between the Edit and Save clicks. Add, delete, search,
-            ' clear and load stay disabled until Save, so that row cannot be removed or renumbered
-            ' in between.
-            es = DataGridView1.CurrentRow.Cells(0).Value
+            ' editedId holds the edited row's ID between the Edit and Save clicks. Add, delete,
+            ' search, clear and load stay disabled until Save, so that row cannot be removed or
+            ' renumbered in between.
+            editedId = DataGridView1.CurrentRow.Cells(0).Value
             txtname.Text = DataGridView1.CurrentRow.Cells(1).Value
             btnedit.Text = "      Save"
             btnedit.Image = My.Resources.ok16
@@ -63,7 +63,7 @@ Public Class frmmain
             Dim foundnowRows() As Data.DataRow
 
             foundRows = dt.Select(" Name='" & txtname.Text.Replace("'", "''") & "'")
-            foundnowRows = dt.Select("ID='" & es & "'")
+            foundnowRows = dt.Select("ID='" & editedId & "'")
             If foundRows.Length > 0 Then
                 ' A matching name is accepted only when it belongs to the row being edited, so
                 ' saving an unchanged name works.
@@ -126,10 +126,10 @@ Public Class frmmain
         dt.DefaultView.RowFilter = Nothing
 
         Try
-            Dim WriteAndReadToFile As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Names.txt")
+            Dim writer As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Names.txt")
             Dim sbd As New System.Text.StringBuilder
             sbd.Append("Names:")
-            WriteAndReadToFile.WriteLine(sbd.ToString())
+            writer.WriteLine(sbd.ToString())
             Dim x As Integer = 0
             ' Only column 1 (the name) is written, one per line, in the grid's current sort order.
             ' IDs are not stored; loading renumbers them 1..n.
@@ -142,11 +142,11 @@ Public Class frmmain
                     End If
                     x += 1
                 Next
-                WriteAndReadToFile.WriteLine(sbd.ToString())
+                writer.WriteLine(sbd.ToString())
             Next
             x = 0
-            WriteAndReadToFile.Close()
-            WriteAndReadToFile.Dispose()
+            writer.Close()
+            writer.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
@@ -171,12 +171,12 @@ Public Class frmmain
                 writer.Dispose()
             End If
             Me.AcceptButton = btnadd
-            Dim WriteAndReadToFile2 As System.IO.StreamReader = New _
+            Dim reader As System.IO.StreamReader = New _
             System.IO.StreamReader(Application.StartupPath & "\Names.txt")
             Dim strH As String
             Dim strHarr() As String
             ' The first line is the "Names:" header and is skipped.
-            strH = WriteAndReadToFile2.ReadLine
+            strH = reader.ReadLine
             ' Split, unlike String.Split, takes the Nothing of an empty file.
             strHarr = Split(strH, ",")
             ' The columns are added only here. The restore handler clears rows but relies on these
@@ -185,7 +185,7 @@ Public Class frmmain
             dt.Columns.Add(New System.Data.DataColumn("Name", GetType(System.String)))
             Dim i As Integer = 1
             While True
-                strH = WriteAndReadToFile2.ReadLine()
+                strH = reader.ReadLine()
                 ' A blank line in Names.txt ends the list, so any names after it are dropped. End
                 ' of file ends it the same way.
                 If Not strH = String.Empty Then
@@ -198,8 +198,8 @@ Public Class frmmain
                     Exit While
                 End If
             End While
-            WriteAndReadToFile2.Close()
-            WriteAndReadToFile2.Dispose()
+            reader.Close()
+            reader.Dispose()
 
             DataGridView1.DataSource = dt
             DataGridView1.RowHeadersVisible = False
@@ -224,11 +224,11 @@ Public Class frmmain
         dts.Clear()
         dts.Reset()
         Try
-            Dim WriteAndReadToFile2 As System.IO.StreamReader = New _
+            Dim reader As System.IO.StreamReader = New _
             System.IO.StreamReader(Application.StartupPath & "\Settings.txt")
             Dim strH As String
             Dim strHarr() As String
-            strH = WriteAndReadToFile2.ReadLine
+            strH = reader.ReadLine
             ' The header line "item;settings" sets the column count. A data line with more ";"
             ' fields than the header throws when it is assigned to ItemArray.
             strHarr = strH.Split(";")
@@ -236,37 +236,37 @@ Public Class frmmain
                 dts.Columns.Add(New System.Data.DataColumn())
             Next
 
-            Dim i As DataRow
+            Dim dr As DataRow
             While True
-                strH = WriteAndReadToFile2.ReadLine
+                strH = reader.ReadLine
                 ' In VB, Nothing = "" is True, so reading stops at end of file as well as at the
                 ' first blank line.
                 If Not strH = String.Empty Then
-                    i = dts.NewRow
-                    i.ItemArray = strH.Split(";")
-                    dts.Rows.Add(i)
+                    dr = dts.NewRow
+                    dr.ItemArray = strH.Split(";")
+                    dts.Rows.Add(dr)
                 Else
                     Exit While
                 End If
             End While
-            WriteAndReadToFile2.Close()
-            WriteAndReadToFile2.Dispose()
+            reader.Close()
+            reader.Dispose()
 
             ' Field order in the "general" line is: picture file, font family, style code, size,
             ' colour, "WxH" window size, window state. Rows are read by position, so "general"
             ' must be the first data line and "Winner" the second. A line with fewer than seven
             ' fields throws in String.Join.
             pic = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 0, 1)
-            Dim picp As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 1, 1)
-            Dim ff As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 2, 1)
+            Dim fontName As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 1, 1)
+            Dim styleCode As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 2, 1)
             Dim fs As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 3, 1)
             Dim fc As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 4, 1)
             Dim size As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 5, 1)
             Dim max As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 6, 1)
             ' "576x361" gives width 576 and height 361.
             Dim width As Integer = String.Join(",", size.Split("x"), 0, 1)
-            Dim heigth As Integer = String.Join(",", size.Split("x"), 1, 1)
-            frmwinner.Height = heigth
+            Dim height As Integer = String.Join(",", size.Split("x"), 1, 1)
+            frmwinner.Height = height
             frmwinner.Width = width
             ' The string converts to the enum value, so "0" means FormWindowState.Normal.
             frmwinner.WindowState = max
@@ -275,16 +275,16 @@ Public Class frmmain
             Dim y As Integer = String.Join(",", lblPosition.Split(","), 1, 1)
             ' Field 4 is a packed ARGB integer stored as text.
             frmwinner.Label1.ForeColor = Color.FromArgb(fc)
-            If ff = "0" Then
+            If styleCode = "0" Then
                 ' Style codes 0, 1 and 2 give Regular, Bold and Italic. Any other value, including
                 ' the default 3, gives Bold and Italic.
-                frmwinner.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
-            ElseIf ff = "1" Then
-                frmwinner.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
-            ElseIf ff = "2" Then
-                frmwinner.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
+                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
+            ElseIf styleCode = "1" Then
+                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
+            ElseIf styleCode = "2" Then
+                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
             Else
-                frmwinner.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
+                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
             End If
             ' A blank or missing file in the background folder leaves the window without an image
             ' instead of throwing.
@@ -318,9 +318,9 @@ Public Class frmmain
             Next
             ' After the shuffle, a second random index across the whole list picks the winner.
             ' Next(Count) returns 0 to Count-1.
-            Dim talker As String = namesList(rng.Next(namesList.Count))
+            Dim winner As String = namesList(rng.Next(namesList.Count))
             frmwinner.Text = "Winners"
-            frmwinner.Label1.Text = talker
+            frmwinner.Label1.Text = winner
             ' The Winner setting is the label's centre point, so half the label size is
             ' subtracted. "/" yields a Double that rounds into the Integer: x = 290 and width 121
             ' give 290 - 60.5 = 229.5, which rounds to 230.
@@ -336,54 +336,54 @@ Public Class frmmain
     Private Sub btnsettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsettings.Click
         dts.Clear()
         dts.Reset()
-        Dim WriteAndReadToFile2 As System.IO.StreamReader = New _
+        Dim reader As System.IO.StreamReader = New _
         System.IO.StreamReader(Application.StartupPath & "\Settings.txt")
         Dim strH As String
         Dim strHarr() As String
-        strH = WriteAndReadToFile2.ReadLine
+        strH = reader.ReadLine
         strHarr = strH.Split(";")
         For Each s As String In strHarr
             dts.Columns.Add(New System.Data.DataColumn())
         Next
 
-        Dim i As DataRow
+        Dim dr As DataRow
         While True
-            strH = WriteAndReadToFile2.ReadLine
+            strH = reader.ReadLine
             If Not strH = String.Empty Then
-                i = dts.NewRow
-                i.ItemArray = strH.Split(";")
-                dts.Rows.Add(i)
+                dr = dts.NewRow
+                dr.ItemArray = strH.Split(";")
+                dts.Rows.Add(dr)
             Else
                 Exit While
             End If
         End While
-        WriteAndReadToFile2.Close()
-        WriteAndReadToFile2.Dispose()
+        reader.Close()
+        reader.Dispose()
 
         pic = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 0, 1)
-        Dim picp As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 1, 1)
-        Dim ff As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 2, 1)
+        Dim fontName As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 1, 1)
+        Dim styleCode As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 2, 1)
         Dim fs As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 3, 1)
         Dim fc As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 4, 1)
         Dim size As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 5, 1)
         Dim max As String = String.Join(",", dts.Rows(0)(1).ToString.Split(","), 6, 1)
         Dim width As Integer = String.Join(",", size.Split("x"), 0, 1)
-        Dim heigth As Integer = String.Join(",", size.Split("x"), 1, 1)
-        frmsettings.Height = heigth
+        Dim height As Integer = String.Join(",", size.Split("x"), 1, 1)
+        frmsettings.Height = height
         frmsettings.Width = width
         frmsettings.WindowState = max
         Dim lblPosition As String = dts.Rows(1)(1)
         Dim x As Integer = String.Join(",", lblPosition.Split(","), 0, 1)
         Dim y As Integer = String.Join(",", lblPosition.Split(","), 1, 1)
         frmsettings.Label1.ForeColor = Color.FromArgb(fc)
-        If ff = "0" Then
-            frmsettings.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
-        ElseIf ff = "1" Then
-            frmsettings.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
-        ElseIf ff = "2" Then
-            frmsettings.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
+        If styleCode = "0" Then
+            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
+        ElseIf styleCode = "1" Then
+            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
+        ElseIf styleCode = "2" Then
+            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
         Else
-            frmsettings.Label1.Font = New Font(picp, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
+            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
         End If
         If pic = "" Or IO.File.Exists(Application.StartupPath & "\background\" & pic) = False Then
             frmsettings.BackgroundImage = Nothing
@@ -409,10 +409,10 @@ Public Class frmmain
             ' is lifted while the grid rows are written, as on close, and put back after.
             Dim filter As String = dt.DefaultView.RowFilter
             dt.DefaultView.RowFilter = Nothing
-            Dim WriteAndReadToFile As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Names.txt")
+            Dim writer As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Names.txt")
             Dim sbd As New System.Text.StringBuilder
             sbd.Append("Names:")
-            WriteAndReadToFile.WriteLine(sbd.ToString())
+            writer.WriteLine(sbd.ToString())
             Dim x As Integer = 0
             For Each row As DataGridViewRow In DataGridView1.Rows
                 sbd = New System.Text.StringBuilder
@@ -423,12 +423,12 @@ Public Class frmmain
                     End If
                     x += 1
                 Next
-                WriteAndReadToFile.WriteLine(sbd.ToString())
+                writer.WriteLine(sbd.ToString())
             Next
             dt.DefaultView.RowFilter = filter
             x = 0
-            WriteAndReadToFile.Close()
-            WriteAndReadToFile.Dispose()
+            writer.Close()
+            writer.Dispose()
             Dim SaveFileDialog1 As New SaveFileDialog()
             ' The default name includes the current time to the second, so repeated backups get
             ' distinct names.
@@ -472,15 +472,15 @@ Public Class frmmain
                     ' again.
                     dt.Clear()
 
-                    Dim WriteAndReadToFile2 As System.IO.StreamReader = New _
+                    Dim reader As System.IO.StreamReader = New _
                     System.IO.StreamReader(Application.StartupPath & "\Names.txt")
                     Dim strH As String
                     Dim strHarr() As String
-                    strH = WriteAndReadToFile2.ReadLine
+                    strH = reader.ReadLine
                     strHarr = Split(strH, ",")
                     Dim i As Integer = 1
                     While True
-                        strH = WriteAndReadToFile2.ReadLine()
+                        strH = reader.ReadLine()
                         If Not strH = String.Empty Then
                             Dim dr As DataRow = dt.NewRow()
                             dr.Item(0) = i
@@ -491,8 +491,8 @@ Public Class frmmain
                             Exit While
                         End If
                     End While
-                    WriteAndReadToFile2.Close()
-                    WriteAndReadToFile2.Dispose()
+                    reader.Close()
+                    reader.Dispose()
 
                     DataGridView1.DataSource = dt
                     DataGridView1.RowHeadersVisible = False
