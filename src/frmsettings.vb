@@ -40,7 +40,7 @@ Public Class frmsettings
         Label1.Location = New Point(X, Y)
     End Sub
     Private Sub btnbackground_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnbackground.Click
-        Dim patho As String
+        Dim folder As String
         If Not IO.Directory.Exists(Application.StartupPath & "\background\") Then
             IO.Directory.CreateDirectory(Application.StartupPath & "\background\")
         End If
@@ -51,7 +51,7 @@ Public Class frmsettings
         openDial.RestoreDirectory = True
         Try
             If openDial.ShowDialog = Windows.Forms.DialogResult.OK Then
-                patho = openDial.FileName.Replace(openDial.SafeFileName, "")
+                folder = openDial.FileName.Replace(openDial.SafeFileName, "")
                 ' Only the file name is stored. Loading looks for it in the background folder,
                 ' which is why images from elsewhere are copied there.
                 Module1.pic = My.Computer.FileSystem.GetName(openDial.FileName)
@@ -59,7 +59,7 @@ Public Class frmsettings
                 Dim oldImage As Image = Me.BackgroundImage
                 Me.BackgroundImage = Nothing
                 If oldImage IsNot Nothing Then oldImage.Dispose()
-                If (Application.StartupPath & "\background\").Replace("\", IO.Path.DirectorySeparatorChar) = patho.Replace("\", IO.Path.DirectorySeparatorChar) Then
+                If (Application.StartupPath & "\background\").Replace("\", IO.Path.DirectorySeparatorChar) = folder.Replace("\", IO.Path.DirectorySeparatorChar) Then
                     ' Image.FromFile keeps the file open while the image is in use.
                     Me.BackgroundImage = Image.FromFile(openDial.FileName.Replace("\", IO.Path.DirectorySeparatorChar))
                 Else
@@ -119,7 +119,7 @@ Public Class frmsettings
                 dts.Reset()
                 Dim countPart As String
                 Dim s As String
-                Dim kbdt As System.Data.DataRow
+                Dim dr As System.Data.DataRow
                 Try
                     Dim sr As New IO.StreamReader(Application.StartupPath & "\Settings.txt")
                     s = sr.ReadLine
@@ -135,9 +135,9 @@ Public Class frmsettings
                         ' ReadLine returns Nothing at end of file, which VB treats as equal to
                         ' String.Empty, so reading stops at the end or at the first blank line.
                         If s <> String.Empty Then
-                            kbdt = dts.NewRow
-                            kbdt.ItemArray = s.Split(";")
-                            dts.Rows.Add(kbdt)
+                            dr = dts.NewRow
+                            dr.ItemArray = s.Split(";")
+                            dts.Rows.Add(dr)
                         Else
                             Exit While
                         End If
