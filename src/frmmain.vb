@@ -15,7 +15,7 @@ Public Class frmmain
             ' expression, so it is doubled there and does not end the quoted string.
             foundRows = dt.Select(" Name='" & txtname.Text.Replace("'", "''") & "'")
             If foundRows.Length > 0 Then
-                MessageBox.Show("Name is duplicate.", "Error", MessageBoxButtons.OK.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                MessageBox.Show("Name is duplicate.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             ' New IDs continue from the largest existing ID.
@@ -68,7 +68,7 @@ Public Class frmmain
                 ' A matching name is accepted only when it belongs to the row being edited, so
                 ' saving an unchanged name works.
                 If foundnowRows(0)(0) <> foundRows(0)(0) Then
-                    MessageBox.Show("Name is duplicate.", "Error", MessageBoxButtons.OK.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show("Name is duplicate.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
             End If
@@ -191,7 +191,7 @@ Public Class frmmain
                 If Not strH = String.Empty Then
                     Dim dr As DataRow = dt.NewRow()
                     dr.Item(0) = i
-                    dr.Item(1) = strH.ToString
+                    dr.Item(1) = strH
                     dt.Rows.Add(dr)
                     i += 1
                 Else
@@ -278,13 +278,13 @@ Public Class frmmain
             If styleCode = "0" Then
                 ' Style codes 0, 1 and 2 give Regular, Bold and Italic. Any other value, including
                 ' the default 3, gives Bold and Italic.
-                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
+                frmwinner.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Regular)
             ElseIf styleCode = "1" Then
-                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
+                frmwinner.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Bold)
             ElseIf styleCode = "2" Then
-                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
+                frmwinner.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Italic)
             Else
-                frmwinner.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
+                frmwinner.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Bold Or FontStyle.Italic)
             End If
             ' A blank or missing file in the background folder leaves the window without an image
             ' instead of throwing.
@@ -377,13 +377,13 @@ Public Class frmmain
         Dim y As Integer = String.Join(",", lblPosition.Split(","), 1, 1)
         frmsettings.Label1.ForeColor = Color.FromArgb(fc)
         If styleCode = "0" Then
-            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Regular)
+            frmsettings.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Regular)
         ElseIf styleCode = "1" Then
-            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold)
+            frmsettings.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Bold)
         ElseIf styleCode = "2" Then
-            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Italic)
+            frmsettings.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Italic)
         Else
-            frmsettings.Label1.Font = New Font(fontName, Convert.ToSingle(CDec(fs)), FontStyle.Bold Or FontStyle.Italic)
+            frmsettings.Label1.Font = New Font(fontName, CDec(fs), FontStyle.Bold Or FontStyle.Italic)
         End If
         If pic = "" Or IO.File.Exists(Application.StartupPath & "\background\" & pic) = False Then
             frmsettings.BackgroundImage = Nothing
@@ -484,7 +484,7 @@ Public Class frmmain
                         If Not strH = String.Empty Then
                             Dim dr As DataRow = dt.NewRow()
                             dr.Item(0) = i
-                            dr.Item(1) = strH.ToString
+                            dr.Item(1) = strH
                             dt.Rows.Add(dr)
                             i += 1
                         Else
